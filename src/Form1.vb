@@ -31,9 +31,7 @@ Public Class Form1
     End Sub
 
     Private Sub NFontSize_ValueChanged(sender As Object, e As EventArgs) Handles NFontSize.ValueChanged
-        Dim FD = New FontDialog()
-        FD.Font = New Font(CBFontFamily.Text, NFontSize.Value, LOutputTime.Font.Style)
-        LOutputTime.Font = FD.Font
+        LOutputTime.Font = New Font(CBFontFamily.Text, NFontSize.Value, LOutputTime.Font.Style)
         ' Fits the window to the label plus room for the controls above it; a 613-pixel-wide label
         ' gives a width of 653.
         Width = Max(LOutputTime.Width + 40, 439)
@@ -58,9 +56,7 @@ Public Class Form1
     End Sub
 
     Private Sub CBFontFamily_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CBFontFamily.SelectedIndexChanged
-        Dim FD = New FontDialog()
-        FD.Font = New Font(CBFontFamily.Text, NFontSize.Value, LOutputTime.Font.Style)
-        LOutputTime.Font = FD.Font
+        LOutputTime.Font = New Font(CBFontFamily.Text, NFontSize.Value, LOutputTime.Font.Style)
         Width = Max(LOutputTime.Width + 40, 439)
         Height = Max(LOutputTime.Height + 115, 144)
     End Sub

@@ -22,6 +22,10 @@ Public Class Form1Tests
         Return condition()
     End Function
 
+    Private Shared Sub Raise(control As Control, onEvent As String)
+        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub StartStopAndResetTime()
         Using f = NewForm()
@@ -79,6 +83,38 @@ Public Class Form1Tests
             f.Height = 50
             Assert.Equal(400, f.Width)
             Assert.Equal(200, f.Height)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SizeBoxSetsDisplayAndWindow()
+        Using f = NewForm()
+            f.NFontSize.Value = 40
+            Assert.Equal(40.0F, f.LOutputTime.Font.Size)
+            Assert.Equal(Math.Max(f.LOutputTime.Width + 40, 439), f.Width)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FamilyListSetsDisplayAtTheBoxSize()
+        Using f = NewForm()
+            f.NFontSize.Value = 40
+            f.CBFontFamily.SelectedIndex = f.CBFontFamily.Items.Count - 1
+            Assert.Equal(f.CBFontFamily.Text, f.LOutputTime.Font.Name)
+            Assert.Equal(40.0F, f.LOutputTime.Font.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LabelsBringBackTheFixedFont()
+        Using f = NewForm()
+            f.NFontSize.Value = 40
+            Raise(f.LFont, "OnClick")
+            Assert.Equal(24.0F, f.LOutputTime.Font.Size)
+
+            f.NFontSize.Value = 100
+            Raise(f.LMillTime, "OnDoubleClick")
+            Assert.Equal(24.0F, f.LOutputTime.Font.Size)
         End Using
     End Sub
 End Class
