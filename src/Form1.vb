@@ -44,11 +44,13 @@ Public Class Form1
         FD.Color = LOutputTime.ForeColor
         FD.FontMustExist = True
         FD.ShowColor = True
+        FD.MinSize = NFontSize.Minimum
+        FD.MaxSize = NFontSize.Maximum
 
         If FD.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
+            NFontSize.Value = FD.Font.Size
             LOutputTime.Font = FD.Font
             LOutputTime.ForeColor = FD.Color
-            NFontSize.Value = FD.Font.Size
             Width = Max(LOutputTime.Width + 40, 439)
             Height = Max(LOutputTime.Height + 115, 144)
         End If

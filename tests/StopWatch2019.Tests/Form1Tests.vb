@@ -26,6 +26,22 @@ Public Class Form1Tests
         GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
     End Sub
 
+    ' Presses OK or Cancel on the font dialog once BConfFont has opened it.
+    Private Shared Sub AnswerDialog(ok As Boolean)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick,
+            Sub()
+                For Each dialog As Form In Application.OpenForms
+                    If TypeOf dialog IsNot Form1 Then
+                        t.Stop()
+                        CType(If(ok, dialog.AcceptButton, dialog.CancelButton), Button).PerformClick()
+                        Return
+                    End If
+                Next
+            End Sub
+        t.Start()
+    End Sub
+
     <Fact>
     Public Sub StartStopAndResetTime()
         Using f = NewForm()
@@ -115,6 +131,30 @@ Public Class Form1Tests
             f.NFontSize.Value = 100
             Raise(f.LMillTime, "OnDoubleClick")
             Assert.Equal(24.0F, f.LOutputTime.Font.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FontDialogOkKeepsItsFamilyAndTheBoxInRange()
+        Using f = NewForm()
+            Dim family = f.CBFontFamily.Items.Cast(Of String)().First(Function(n) n <> New Font(f.CBFontFamily.Text, 10).Name)
+            f.NFontSize.Value = 40
+            f.LOutputTime.Font = New Font(family, 40)
+            AnswerDialog(True)
+            f.BConfFont.PerformClick()
+            Assert.InRange(f.NFontSize.Value, f.NFontSize.Minimum, f.NFontSize.Maximum)
+            Assert.Equal(family, f.LOutputTime.Font.Name)
+            Assert.Equal(CSng(f.NFontSize.Value), f.LOutputTime.Font.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FontDialogCancelKeepsTheDisplay()
+        Using f = NewForm()
+            Dim before = f.LOutputTime.Font
+            AnswerDialog(False)
+            f.BConfFont.PerformClick()
+            Assert.Same(before, f.LOutputTime.Font)
         End Using
     End Sub
 End Class
