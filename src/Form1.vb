@@ -38,7 +38,7 @@ Public Class Form1
         Height = Max(LOutputTime.Height + 115, 144)
     End Sub
 
-    Private Sub CBFontFamily_Click(sender As Object, e As EventArgs) Handles BConfFont.Click
+    Private Sub BConfFont_Click(sender As Object, e As EventArgs) Handles BConfFont.Click
         Dim FD As New FontDialog()
         FD.Font = LOutputTime.Font
         FD.Color = LOutputTime.ForeColor
@@ -74,7 +74,7 @@ Public Class Form1
         Height = Max(LOutputTime.Height + 115, 144)
     End Sub
 
-    Private Sub LMillTime_Click(sender As Object, e As EventArgs) Handles LMillTime.DoubleClick
+    Private Sub LMillTime_DoubleClick(sender As Object, e As EventArgs) Handles LMillTime.DoubleClick
         InitFontFamily()
     End Sub
 
