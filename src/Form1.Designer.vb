@@ -26,7 +26,7 @@ Partial Class Form1
         Me.CBFontFamily = New System.Windows.Forms.ComboBox()
         Me.LFont = New System.Windows.Forms.Label()
         Me.BConfFont = New System.Windows.Forms.Button()
-        Me.LMillTime = New System.Windows.Forms.Label()
+        Me.LFontSize = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.NFontSize = New System.Windows.Forms.NumericUpDown()
         Me.BStart = New System.Windows.Forms.Button()
@@ -63,15 +63,15 @@ Partial Class Form1
         Me.BConfFont.Text = "フォント設定"
         Me.BConfFont.UseVisualStyleBackColor = True
         '
-        'LMillTime
+        'LFontSize
         '
-        Me.LMillTime.AutoSize = True
-        Me.LMillTime.ForeColor = System.Drawing.Color.White
-        Me.LMillTime.Location = New System.Drawing.Point(12, 16)
-        Me.LMillTime.Name = "LMillTime"
-        Me.LMillTime.Size = New System.Drawing.Size(58, 12)
-        Me.LMillTime.TabIndex = 17
-        Me.LMillTime.Text = "文字サイズ"
+        Me.LFontSize.AutoSize = True
+        Me.LFontSize.ForeColor = System.Drawing.Color.White
+        Me.LFontSize.Location = New System.Drawing.Point(12, 16)
+        Me.LFontSize.Name = "LFontSize"
+        Me.LFontSize.Size = New System.Drawing.Size(58, 12)
+        Me.LFontSize.TabIndex = 17
+        Me.LFontSize.Text = "文字サイズ"
         '
         'Label1
         '
@@ -135,7 +135,7 @@ Partial Class Form1
         Me.Controls.Add(Me.CBFontFamily)
         Me.Controls.Add(Me.LFont)
         Me.Controls.Add(Me.BConfFont)
-        Me.Controls.Add(Me.LMillTime)
+        Me.Controls.Add(Me.LFontSize)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.NFontSize)
         Me.Controls.Add(Me.BStart)
@@ -152,7 +152,7 @@ Partial Class Form1
     Friend WithEvents CBFontFamily As ComboBox
     Friend WithEvents LFont As Label
     Friend WithEvents BConfFont As Button
-    Friend WithEvents LMillTime As Label
+    Friend WithEvents LFontSize As Label
     Friend WithEvents Label1 As Label
     Friend WithEvents NFontSize As NumericUpDown
     Friend WithEvents BStart As Button

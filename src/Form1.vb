@@ -74,7 +74,7 @@ Public Class Form1
         Height = Max(LOutputTime.Height + 115, 144)
     End Sub
 
-    Private Sub LMillTime_DoubleClick(sender As Object, e As EventArgs) Handles LMillTime.DoubleClick
+    Private Sub LFontSize_DoubleClick(sender As Object, e As EventArgs) Handles LFontSize.DoubleClick
         InitFontFamily()
     End Sub
 

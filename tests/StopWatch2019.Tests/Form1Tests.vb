@@ -129,7 +129,7 @@ Public Class Form1Tests
             Assert.Equal(24.0F, f.LOutputTime.Font.Size)
 
             f.NFontSize.Value = 100
-            Raise(f.LMillTime, "OnDoubleClick")
+            Raise(f.LFontSize, "OnDoubleClick")
             Assert.Equal(24.0F, f.LOutputTime.Font.Size)
         End Using
     End Sub
