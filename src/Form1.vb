@@ -84,7 +84,7 @@ Public Class Form1
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' The start button's caption doubles as the run state: "開始" means idle, so changing that
-        ' text also breaks the checks in BStart_Click and ShowLeftTime.
+        ' text also breaks the checks in BStart_Click and ShowElapsedTime.
         If BStart.Text = "開始" Then
             Return
         End If
@@ -93,7 +93,7 @@ Public Class Form1
             StopCore()
             Return
         End If
-        ShowLeftTime()
+        ShowElapsedTime()
     End Sub
 
     Private Sub BStart_Click(sender As Object, e As EventArgs) Handles BStart.Click
@@ -134,7 +134,7 @@ Public Class Form1
         BStart.Enabled = True
     End Sub
 
-    Sub ShowLeftTime()
+    Sub ShowElapsedTime()
         If BStart.Text = "開始" Then
             LOutputTime.Text = "00'00""0"
         Else
