@@ -3,7 +3,6 @@ Imports System.Math
 Public Class Form1
     Dim dT As DateTime
     Dim dTMax As DateTime
-    Dim tSpanTmp As TimeSpan
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
         NFontSize.Value = My.Settings.CNFontSize
         GetFontFamilyList()
@@ -67,9 +66,7 @@ Public Class Form1
     ''' Returns the display to one fixed font at 24 points.
     ''' </summary>
     Private Sub InitFontFamily()
-        Dim FD = New FontDialog()
-        FD.Font = New Font("HGP創英角ｺﾞｼｯｸUB", 24, LOutputTime.Font.Style)
-        LOutputTime.Font = FD.Font
+        LOutputTime.Font = New Font("HGP創英角ｺﾞｼｯｸUB", 24, LOutputTime.Font.Style)
         Width = Max(LOutputTime.Width + 40, 439)
         Height = Max(LOutputTime.Height + 115, 144)
     End Sub
